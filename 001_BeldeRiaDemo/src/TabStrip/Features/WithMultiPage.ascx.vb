@@ -19,7 +19,7 @@ Public Class WithMultiPage
     Protected PVDataBinding As BeldeRia.WebControls.PageView
     Protected PVSkin As BeldeRia.WebControls.PageView
     Protected PVBuilder As BeldeRia.WebControls.PageView
-    Protected demoTab As TabStrip.DemoTabControl
+    Protected demoTab As DemoTabControl
 
 #Region " Web Form Designer Generated Code "
 
