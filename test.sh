@@ -9,8 +9,10 @@ export DEMO_URL="http://127.0.0.1:$PORT"
 001_BeldeRiaDemo/start.sh >/dev/null || exit 1
 trap '001_BeldeRiaDemo/start.sh stop' EXIT
 passed=0; failed=0; status=0
-for project in 001_BeldeRiaDemo/Tests; do
-  out=$(dotnet test "$project" -nologo 2>&1); rc=$?
+dotnet build 002_BeldeRiaUtils/src -nologo -v q >/dev/null && dotnet build stubs/devenv -nologo -v q >/dev/null || exit 1
+for project in 001_BeldeRiaDemo/Tests 002_BeldeRiaUtils/Tests; do
+  # OpenVSProject's message box needs a display: each run gets its own Xvfb.
+  out=$(xvfb-run -a dotnet test "$project" -nologo 2>&1); rc=$?
   echo "$out"
   [ $rc -eq 0 ] || status=1
   p=$(echo "$out" | grep -oE 'Passed: +[0-9]+' | grep -oE '[0-9]+' | tail -1)
