@@ -57,6 +57,40 @@ Public Class Site
             {"__EVENTTARGET", m.Groups(1).Value}, {"__EVENTARGUMENT", argument}})
     End Function
 
+    ''' <summary>Presses the submit button whose ID ends with id.</summary>
+    Public Function Press(ByVal id As String) As String
+        Dim m As Match = Regex.Match(Html, "<input type=""submit"" name=""([^""]+)"" value=""([^""]*)"" id=""[^""]*" & id & """")
+        Assert.True(m.Success, "no button " & id)
+        Return Post(New Dictionary(Of String, String) From {{m.Groups(1).Value, WebUtility.HtmlDecode(m.Groups(2).Value)}})
+    End Function
+
+    ''' <summary>Picks a value in the auto-posting list whose ID ends with id.</summary>
+    Public Function Pick(ByVal id As String, ByVal value As String) As String
+        Dim name As String = Regex.Match(Html, "<select name=""([^""]+)""[^>]*id=""[^""]*" & id & """").Groups(1).Value
+        Return Post(New Dictionary(Of String, String) From {{name, value}, {"__EVENTTARGET", name}})
+    End Function
+
+    ''' <summary>The opening tag of the element whose ID ends with id.</summary>
+    Public Function Tag(ByVal id As String) As String
+        Dim m As Match = Regex.Match(Html, "<[^<>]* id=""[^""]*" & id & """[^>]*>")
+        Assert.True(m.Success, "no element " & id)
+        Return m.Value
+    End Function
+
+    ''' <summary>The text of the element whose ID ends with id.</summary>
+    Public Function Text(ByVal id As String) As String
+        Return Regex.Match(Html, " id=""[^""]*" & id & """[^>]*>([^<]*)<").Groups(1).Value
+    End Function
+
+    ''' <summary>The data-path of each item under the given path, in order.</summary>
+    Public Function Children(ByVal path As String) As List(Of String)
+        Dim found As New List(Of String)
+        For Each m As Match In Regex.Matches(Html, "data-path=""" & Regex.Escape(path) & "/([^/""]+)""")
+            found.Add(m.Groups(1).Value)
+        Next
+        Return found
+    End Function
+
     ''' <summary>The class attribute of the item whose data-path is path.</summary>
     Public Function ItemClass(ByVal path As String) As String
         Dim m As Match = Regex.Match(Html, "class=""([^""]*)"" data-path=""" & Regex.Escape(path) & """")

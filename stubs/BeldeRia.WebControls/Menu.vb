@@ -133,12 +133,17 @@ Public Class Menu
 
 #Region " View state "
 
+    ''' <summary>
+    ''' The state names the menu's ID: a menu that a handler puts in another's place, where ASP.NET
+    ''' hands it the state saved there, keeps its own items.
+    ''' </summary>
     Protected Overrides Function SaveViewState() As Object
-        Return New Pair(MyBase.SaveViewState(), SaveGroup(m_topGroup))
+        Return New Triplet(MyBase.SaveViewState(), SaveGroup(m_topGroup), ID)
     End Function
 
     Protected Overrides Sub LoadViewState(ByVal savedState As Object)
-        Dim state As Pair = DirectCast(savedState, Pair)
+        Dim state As Triplet = DirectCast(savedState, Triplet)
+        If CStr(state.Third) <> ID Then Return
         MyBase.LoadViewState(state.First)
         Dim customItems As New List(Of MenuItem)
         CollectCustomItems(m_topGroup, customItems)
