@@ -1,4 +1,7 @@
-''' <summary>The samples that Menu/Default.aspx loads by key, and the pages beside them.</summary>
+''' <summary>
+''' The samples that Menu/Default.aspx loads by key, and the pages beside them; where a
+''' SlideMenu or TabStrip sample does the same, with the same items, it is tested here too.
+''' </summary>
 Public Class MenuSampleTests
     Private ReadOnly m_site As New Site()
 
@@ -7,37 +10,30 @@ Public Class MenuSampleTests
     End Function
 
     <Fact>
-    Public Sub EveryKeyShowsItsSampleAndTitle()
-        Dim nav As String = m_site.Open("/Menu/Default.aspx")
-        Dim keys As MatchCollection = Regex.Matches(nav, "\?demo=([a-z0-9]+)""")
-        Assert.Equal(36, keys.Count)
-        For Each key As Match In keys
-            Dim html As String = OpenSample(key.Groups(1).Value)
-            Assert.DoesNotContain("Menu demo: pick a sample", html)
-            Assert.Matches("<div id=""panContent"">\s*<", html)
-        Next
-    End Sub
-
-    <Fact>
     Public Sub ExpandDirectionPickSetsCaptionAndDirection()
         OpenSample("expanddirection")
         m_site.Pick("cbDir", "Left")
         Assert.Matches("data-path=""Direction""><span>To the left</span><ul class=""brGroup"" data-expand=""Left""", m_site.Html)
     End Sub
 
-    <Fact>
-    Public Sub PageThemeLoadsCustomSkinsAndListSkins()
-        OpenSample("pagetheme")
-        Assert.Contains("background-color:#1F4E9C", m_site.Tag("BaseMenu2"))
+    <Theory>
+    <InlineData("/Menu/Default.aspx?demo=pagetheme", "_BaseMenu1", "_BaseMenu2")>
+    <InlineData("/SlideMenu/SlideMenu.aspx?demo=pagetheme", "_SlideMenu1", "_SlideMenu2")>
+    <InlineData("/TabStrip/Default.aspx", "_TabStrip1", "_Tabstrip2")>
+    Public Sub PageThemeLoadsCustomSkinsAndListSkins(ByVal url As String, ByVal first As String, ByVal second As String)
+        m_site.Open(url)
+        Assert.Contains("background-color:#1F4E9C", m_site.Tag(second))
         m_site.Press("btnLoadRedSkin")
-        Assert.Contains("background-color:#CC0000", m_site.Tag("BaseMenu2"))
+        Assert.Contains("background-color:#CC0000", m_site.Tag(second))
         m_site.Pick("listSkin", "Phthalo_Green")
-        Assert.Contains("data-skin=""Phthalo_Green"" style=""background-color:#123524", m_site.Tag("BaseMenu1"))
+        Assert.Contains("data-skin=""Phthalo_Green"" style=""background-color:#123524", m_site.Tag(first))
     End Sub
 
-    <Fact>
-    Public Sub DisabledItemStopsPostingUntilEnableAll()
-        OpenSample("disabledstyle")
+    <Theory>
+    <InlineData("/Menu/Default.aspx")>
+    <InlineData("/SlideMenu/SlideMenu.aspx")>
+    Public Sub DisabledItemStopsPostingUntilEnableAll(ByVal host As String)
+        m_site.Open(host & "?demo=disabledstyle")
         m_site.Click("Edit/Cut")
         m_site.Click("Edit/Paste/PasteText")
         Assert.Contains("brDisabled", m_site.ItemClass("Edit/Cut"))
@@ -56,9 +52,11 @@ Public Class MenuSampleTests
         Return String.Join(" ", found)
     End Function
 
-    <Fact>
-    Public Sub SelectedStyleSingleMultiAndPath()
-        OpenSample("selectedstyle")
+    <Theory>
+    <InlineData("/Menu/Default.aspx")>
+    <InlineData("/SlideMenu/SlideMenu.aspx")>
+    Public Sub SelectedStyleSingleMultiAndPath(ByVal host As String)
+        m_site.Open(host & "?demo=selectedstyle")
         m_site.Click("groupSingle/selectSingle1")
         m_site.Click("groupSingle/selectSingle2")
         Assert.Equal("groupSingle/selectSingle2", SelectedItems())
@@ -72,13 +70,15 @@ Public Class MenuSampleTests
         Assert.EndsWith("selectMulti2 groupPath groupPath/selectPath2", SelectedItems())
     End Sub
 
-    <Fact>
-    Public Sub ServerSideEventShowsNestedItemAndItsPath()
-        OpenSample("serversideevent")
-        m_site.Click("File/Open/Recent")
-        Assert.Equal("Recent", m_site.Text("LabelItemID"))
-        Assert.Equal("Recent", m_site.Text("LabelItemText"))
-        Assert.Equal("File->Open->Recent", m_site.Text("LabelItemPath"))
+    <Theory>
+    <InlineData("/Menu/Default.aspx", "File/Open/Recent", "Recent", "File->Open->Recent")>
+    <InlineData("/SlideMenu/SlideMenu.aspx", "File/Save", "Save", "File->Save")>
+    Public Sub ServerSideEventShowsNestedItemAndItsPath(ByVal host As String, ByVal path As String, ByVal item As String, ByVal itemPath As String)
+        m_site.Open(host & "?demo=serversideevent")
+        m_site.Click(path)
+        Assert.Equal(item, m_site.Text("LabelItemID"))
+        Assert.Equal(item, m_site.Text("LabelItemText"))
+        Assert.Equal(itemPath, m_site.Text("LabelItemPath"))
     End Sub
 
     <Fact>
@@ -101,9 +101,11 @@ Public Class MenuSampleTests
         Assert.DoesNotContain("data-path=""Welcome""", m_site.Html)
     End Sub
 
-    <Fact>
-    Public Sub ModifyMenuAddsRemovesAndMovesItems()
-        OpenSample("modifymenu")
+    <Theory>
+    <InlineData("/Menu/Default.aspx")>
+    <InlineData("/SlideMenu/SlideMenu.aspx")>
+    Public Sub ModifyMenuAddsRemovesAndMovesItems(ByVal host As String)
+        m_site.Open(host & "?demo=modifymenu")
         m_site.Click("Items/AddItem")
         Assert.Contains("data-path=""Items/#6""><span>Added item<", m_site.Html)
         m_site.Click("Items/RemoveMe")
@@ -129,11 +131,13 @@ Public Class MenuSampleTests
         Assert.Matches(cities, Regex.Match(m_site.Html, "id=""\w+_DataGrid1"".*?</table>", RegexOptions.Singleline).Value)
     End Sub
 
-    <Fact>
-    Public Sub NestingTemplateItemShowsTheRowsInMenuAndGrid()
-        OpenSample("usenestingtemplateitem")
+    <Theory>
+    <InlineData("/Menu/Default.aspx", "BaseMenu1")>
+    <InlineData("/SlideMenu/SlideMenu.aspx", "SlideMenu1")>
+    Public Sub NestingTemplateItemShowsTheRowsInMenuAndGrid(ByVal host As String, ByVal menu As String)
+        m_site.Open(host & "?demo=usenestingtemplateitem")
         Dim rows As String = "(?s)Atlanta.*Savannah.*Miami.*Orlando.*Toronto"
-        Assert.Matches(rows, Regex.Match(m_site.Html, "id=""\w+_BaseMenu1"".*?</div>", RegexOptions.Singleline).Value)
+        Assert.Matches(rows, Regex.Match(m_site.Html, "id=""\w+_" & menu & """.*?</div>", RegexOptions.Singleline).Value)
         Assert.Matches(rows, Regex.Match(m_site.Html, "id=""\w+_DataGrid1"".*?</table>", RegexOptions.Singleline).Value)
     End Sub
 

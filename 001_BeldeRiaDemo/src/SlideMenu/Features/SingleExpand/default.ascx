@@ -1,0 +1,19 @@
+<%@ Control Inherits="BeldeRia.Demo.SlideMenu.Features.SingleExpand" AutoEventWireup="false" %>
+<br:SlideMenu ID="SingleExpandMenu" runat="server" SlidePaneHeight="100">
+  <br:MenuItem ItemID="Products" Text-Html="Products">
+    <br:MenuItem runat="server" ItemID="Menu" Text-Html="Menu" />
+    <br:MenuItem runat="server" ItemID="SlideMenu" Text-Html="SlideMenu" />
+  </br:MenuItem>
+  <br:MenuItem ItemID="Support" Text-Html="Support">
+    <br:MenuItem runat="server" ItemID="Forum" Text-Html="Forum" />
+  </br:MenuItem>
+</br:SlideMenu>
+<br:SlideMenu ID="MultipleExpand" runat="server" SlidePaneHeight="100">
+  <br:MenuItem ItemID="Products" Text-Html="Products">
+    <br:MenuItem runat="server" ItemID="Menu" Text-Html="Menu" />
+    <br:MenuItem runat="server" ItemID="SlideMenu" Text-Html="SlideMenu" />
+  </br:MenuItem>
+  <br:MenuItem ItemID="Support" Text-Html="Support">
+    <br:MenuItem runat="server" ItemID="Forum" Text-Html="Forum" />
+  </br:MenuItem>
+</br:SlideMenu>
