@@ -19,7 +19,7 @@ Public Class MenuSampleTests
     <Theory>
     <InlineData("/Menu/Default.aspx?demo=pagetheme", "_BaseMenu1", "_BaseMenu2")>
     <InlineData("/SlideMenu/SlideMenu.aspx?demo=pagetheme", "_SlideMenu1", "_SlideMenu2")>
-    <InlineData("/TabStrip/Default.aspx", "_TabStrip1", "_Tabstrip2")>
+    <InlineData("/TabStrip/Default.aspx", "PageThemeSample_TabStrip1", "PageThemeSample_Tabstrip2")>
     Public Sub PageThemeLoadsCustomSkinsAndListSkins(ByVal url As String, ByVal first As String, ByVal second As String)
         m_site.Open(url)
         Assert.Contains("background-color:#1F4E9C", m_site.Tag(second))

@@ -57,17 +57,23 @@ Public Class Site
             {"__EVENTTARGET", m.Groups(1).Value}, {"__EVENTARGUMENT", argument}})
     End Function
 
-    ''' <summary>Presses the submit button whose ID ends with id.</summary>
-    Public Function Press(ByVal id As String) As String
+    ''' <summary>Presses the submit button whose ID ends with id, with the inputs given.</summary>
+    Public Function Press(ByVal id As String, Optional ByVal inputs As Dictionary(Of String, String) = Nothing) As String
         Dim m As Match = Regex.Match(Html, "<input type=""submit"" name=""([^""]+)"" value=""([^""]*)"" id=""[^""]*" & id & """")
         Assert.True(m.Success, "no button " & id)
-        Return Post(New Dictionary(Of String, String) From {{m.Groups(1).Value, WebUtility.HtmlDecode(m.Groups(2).Value)}})
+        inputs = If(inputs, New Dictionary(Of String, String))
+        inputs(m.Groups(1).Value) = WebUtility.HtmlDecode(m.Groups(2).Value)
+        Return Post(inputs)
+    End Function
+
+    ''' <summary>The name of the input or list whose ID ends with id.</summary>
+    Public Function FieldName(ByVal id As String) As String
+        Return Regex.Match(Html, "name=""([^""]+)""[^>]*id=""[^""]*" & id & """").Groups(1).Value
     End Function
 
     ''' <summary>Picks a value in the auto-posting list whose ID ends with id.</summary>
     Public Function Pick(ByVal id As String, ByVal value As String) As String
-        Dim name As String = Regex.Match(Html, "<select name=""([^""]+)""[^>]*id=""[^""]*" & id & """").Groups(1).Value
-        Return Post(New Dictionary(Of String, String) From {{name, value}, {"__EVENTTARGET", name}})
+        Return Post(New Dictionary(Of String, String) From {{FieldName(id), value}, {"__EVENTTARGET", FieldName(id)}})
     End Function
 
     ''' <summary>The opening tag of the element whose ID ends with id.</summary>
