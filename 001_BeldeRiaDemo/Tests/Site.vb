@@ -57,6 +57,23 @@ Public Class Site
             {"__EVENTTARGET", m.Groups(1).Value}, {"__EVENTARGUMENT", argument}})
     End Function
 
+    ''' <summary>The status a page answers with.</summary>
+    Public Function StatusOf(ByVal path As String) As Integer
+        Return CInt(m_client.GetAsync(BaseUrl & path).Result.StatusCode)
+    End Function
+
+    ''' <summary>
+    ''' Sends a client callback with the form's fields, as the page's script (WebForm_DoCallback)
+    ''' does, and returns the answer; the page stays as it was.
+    ''' </summary>
+    Public Function Callback(ByVal parameter As String) As String
+        Dim page As String = Html
+        Dim target As String = Regex.Match(Html, "WebForm_DoCallback\('([^']+)'").Groups(1).Value
+        Dim answer As String = Post(New Dictionary(Of String, String) From {{"__CALLBACKID", target}, {"__CALLBACKPARAM", parameter}})
+        Html = page
+        Return answer
+    End Function
+
     ''' <summary>Presses the submit button whose ID ends with id, with the inputs given.</summary>
     Public Function Press(ByVal id As String, Optional ByVal inputs As Dictionary(Of String, String) = Nothing) As String
         Dim m As Match = Regex.Match(Html, "<input type=""submit"" name=""([^""]+)"" value=""([^""]*)"" id=""[^""]*" & id & """")

@@ -248,6 +248,8 @@ Public Class Menu
         If item.Checked Then css &= " brChecked"
         If item.Disabled Then css &= " brDisabled"
         writer.AddAttribute(HtmlTextWriterAttribute.Class, css)
+        If item.Selected Then writer.AddStyleAttribute(HtmlTextWriterStyle.FontWeight, "bold")
+        If item.Disabled Then writer.AddStyleAttribute(HtmlTextWriterStyle.Color, "#999999")
         writer.AddAttribute("data-path", item.Path)
         writer.RenderBeginTag(HtmlTextWriterTag.Li)
         Dim href As String = Nothing

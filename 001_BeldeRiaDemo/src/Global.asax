@@ -1,0 +1,1 @@
+<%@ Application Inherits="BeldeRia.Demo.DemoApplication" %>
