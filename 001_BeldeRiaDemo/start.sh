@@ -38,8 +38,10 @@ http {
   }
 }
 CONF
-# The code's paths use backslashes; MONO_IOMAP=all lets Mono resolve them.
-MONO_IOMAP=all setsid fastcgi-mono-server4 /applications=/:"$here/src" \
+# The code's paths use backslashes; MONO_IOMAP=all lets Mono resolve them. Each server
+# compiles the views in a temporary folder of its own.
+mkdir -p "$run/tmp"
+MONO_IOMAP=all TMPDIR="$run/tmp" setsid fastcgi-mono-server4 /applications=/:"$here/src" \
   /socket=tcp:127.0.0.1:$fcgi > "$run/fastcgi.log" 2>&1 < /dev/null &
 echo $! > "$run/fastcgi.pid"
 nginx -c "$run/nginx.conf"

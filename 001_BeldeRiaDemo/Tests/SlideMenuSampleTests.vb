@@ -10,6 +10,15 @@ Public Class SlideMenuSampleTests
         Return Regex.Replace(Regex.Match(m_site.Html, "id=""\w+_DataGrid1"".*?</table>", RegexOptions.Singleline).Value, "\s+", "")
     End Function
 
+    ''' <summary>The items under Data, each "path=text" with its link, if any.</summary>
+    Private Function Tree() As String
+        Dim found As String = ""
+        For Each m As Match In Regex.Matches(m_site.Html, "data-path=""Data/([^""]+)""><(?:span|a href=""([^""]+)"")>([^<]+)<")
+            found &= m.Groups(1).Value & "=" & m.Groups(3).Value & If(m.Groups(2).Success, " " & m.Groups(2).Value, "") & ";"
+        Next
+        Return found
+    End Function
+
     <Fact>
     Public Sub BuildMenuShowsSavedOrBuiltSlideMenu()
         OpenSample("buildmenu")
@@ -32,24 +41,16 @@ Public Class SlideMenuSampleTests
     <Fact>
     Public Sub BindingTableNestsByFieldsAndLinksCities()
         OpenSample("bindingtable")
-        Dim tree As String = ""
-        For Each m As Match In Regex.Matches(m_site.Html, "data-path=""Data/([^""]+)""><(?:span|a href=""([^""]+)"")>([^<]+)<")
-            tree &= m.Groups(1).Value & "=" & m.Groups(3).Value & If(m.Groups(2).Success, " " & m.Groups(2).Value, "") & ";"
-        Next
         Assert.Equal("#0=U.S.A;#0/#0=GA;#0/#0/#0=Atlanta http://www.atlantaga.gov;#0/#0/#1=Savannah http://www.ci.savannah.ga.us;" &
                      "#0/#1=FL;#0/#1/#0=Miami http://www.ci.miami.fl.us;#0/#1/#1=Orlando http://www.cityoforlando.net;" &
-                     "#1=Canada;#1/#0=ON;#1/#0/#0=Toronto http://www.city.toronto.on.ca;", tree)
+                     "#1=Canada;#1/#0=ON;#1/#0/#0=Toronto http://www.city.toronto.on.ca;", Tree())
         Assert.Contains("<td>Toronto</td><td>http://www.city.toronto.on.ca</td><td>50000</td>", Grid())
     End Sub
 
     <Fact>
     Public Sub BindingParentChildNestsByRelation()
         OpenSample("bindingparentchild")
-        Dim tree As String = ""
-        For Each m As Match In Regex.Matches(m_site.Html, "data-path=""Data/([^""]+)""><span>([^<]+)<")
-            tree &= m.Groups(1).Value & "=" & m.Groups(2).Value & ";"
-        Next
-        Assert.Equal("#0=Root;#0/#0=My Documents;#0/#1=Windows;#0/#1/#0=System32;#0/#1/#1=Temp;", tree)
+        Assert.Equal("#0=Root;#0/#0=My Documents;#0/#1=Windows;#0/#1/#0=System32;#0/#1/#1=Temp;", Tree())
         Assert.Contains("<td>FolderID</td><td>ParentFolderID</td><td>FolderName</td>", Grid())
         Assert.Contains("<td>5</td><td>3</td><td>Temp</td>", Grid())
     End Sub
