@@ -66,17 +66,14 @@ Public Class QuickVote
                 Me.plResult.Visible = True
                 ' The grid is bound directly to the open reader, so the connection has to stay
                 ' open until DataBind returns.
-                Dim conn As OleDbConnection = GetDBConnection()
-                conn.Open()
+                Using conn As OleDbConnection = GetDBConnection()
+                    conn.Open()
 
-                Dim reader As OleDbDataReader
-                reader = ExecuteSQL(conn, "Select ProductName, Positive, Negative, Neutral, Total from voting", True)
-
-                Me.DataGrid1.DataSource = reader
-                Me.DataGrid1.DataBind()
-
-                reader.Close()
-                conn.Close()
+                    Using reader As OleDbDataReader = ExecuteSQL(conn, "Select ProductName, Positive, Negative, Neutral, Total from voting", True)
+                        Me.DataGrid1.DataSource = reader
+                        Me.DataGrid1.DataBind()
+                    End Using
+                End Using
             Catch ex As Exception
                 Me.lbError.Text = "Catch an exception when accessing database: " + ex.Message + " Please see source code comment for possible causes."
             End Try
