@@ -84,9 +84,8 @@ Public Class Menu
         Dim found As MenuItem = Nothing
         For Each key As String In path.Split("/"c)
             found = Nothing
-            For i As Integer = 0 To group.Items.Count - 1
-                Dim item As MenuItem = group.Items(i)
-                If key = If(String.IsNullOrEmpty(item.ItemID), "#" & i, item.ItemID) Then found = item : Exit For
+            For Each item As MenuItem In group.Items
+                If key = item.Key Then found = item : Exit For
             Next
             If found Is Nothing Then Return Nothing
             group = found.SubMenu

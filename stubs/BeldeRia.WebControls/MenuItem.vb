@@ -67,12 +67,16 @@ Public Class MenuItem
     ''' </summary>
     Public ReadOnly Property Path As String
         Get
-            Dim key As String = ItemID
-            If String.IsNullOrEmpty(key) Then
-                key = "#" & If(ParentGroup Is Nothing, 0, ParentGroup.Items.IndexOf(Me))
-            End If
-            If IsTopLevel Then Return key
-            Return ParentItem.Path & "/" & key
+            If IsTopLevel Then Return Key
+            Return ParentItem.Path & "/" & Key
+        End Get
+    End Property
+
+    ''' <summary>The item's key in its group: the ItemID, or "#" and the index.</summary>
+    Friend ReadOnly Property Key As String
+        Get
+            If Not String.IsNullOrEmpty(ItemID) Then Return ItemID
+            Return "#" & If(ParentGroup Is Nothing, 0, ParentGroup.Items.IndexOf(Me))
         End Get
     End Property
 
