@@ -127,8 +127,8 @@ Public Class MenuSampleTests
         OpenSample("bindingarray")
         Dim cities As String = "(?s)New York.*L\.A\..*Chicago.*San Francisco"
         Assert.Equal(4, m_site.Children("Cities").Count)
-        Assert.Matches(cities, Regex.Match(m_site.Html, "id=""\w+_BaseMenu2"".*?</div>", RegexOptions.Singleline).Value)
-        Assert.Matches(cities, Regex.Match(m_site.Html, "id=""\w+_DataGrid1"".*?</table>", RegexOptions.Singleline).Value)
+        Assert.Matches(cities, m_site.Element("BaseMenu2", "div"))
+        Assert.Matches(cities, m_site.Element("DataGrid1", "table"))
     End Sub
 
     <Theory>
@@ -137,8 +137,8 @@ Public Class MenuSampleTests
     Public Sub NestingTemplateItemShowsTheRowsInMenuAndGrid(ByVal host As String, ByVal menu As String)
         m_site.Open(host & "?demo=usenestingtemplateitem")
         Dim rows As String = "(?s)Atlanta.*Savannah.*Miami.*Orlando.*Toronto"
-        Assert.Matches(rows, Regex.Match(m_site.Html, "id=""\w+_" & menu & """.*?</div>", RegexOptions.Singleline).Value)
-        Assert.Matches(rows, Regex.Match(m_site.Html, "id=""\w+_DataGrid1"".*?</table>", RegexOptions.Singleline).Value)
+        Assert.Matches(rows, m_site.Element(menu, "div"))
+        Assert.Matches(rows, m_site.Element("DataGrid1", "table"))
     End Sub
 
     <Fact>

@@ -100,6 +100,11 @@ Public Class Site
         Return m.Value
     End Function
 
+    ''' <summary>The markup from the element whose ID ends with "_" and id to its first closing tagName.</summary>
+    Public Function Element(ByVal id As String, ByVal tagName As String) As String
+        Return Regex.Match(Html, "id=""\w+_" & id & """.*?</" & tagName & ">", RegexOptions.Singleline).Value
+    End Function
+
     ''' <summary>The text of the element whose ID ends with id.</summary>
     Public Function Text(ByVal id As String) As String
         Return Regex.Match(Html, " id=""[^""]*" & id & """[^>]*>([^<]*)<").Groups(1).Value

@@ -7,7 +7,7 @@ Public Class SlideMenuSampleTests
     End Function
 
     Private Function Grid() As String
-        Return Regex.Replace(Regex.Match(m_site.Html, "id=""\w+_DataGrid1"".*?</table>", RegexOptions.Singleline).Value, "\s+", "")
+        Return Regex.Replace(m_site.Element("DataGrid1", "table"), "\s+", "")
     End Function
 
     ''' <summary>The items under Data, each "path=text" with its link, if any.</summary>
