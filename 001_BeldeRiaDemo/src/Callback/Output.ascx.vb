@@ -2,10 +2,10 @@ Imports BeldeRia.WebControls
 
 Namespace Callback
 ''' <summary>
-''' Shows the server's date, time zone or time; a client callback rewrites the lServer label without
-''' a full postback.
+''' Server time demo that writes its answer straight to the callback writer instead of updating a
+''' label.
 ''' </summary>
-Public Class ServerTime
+Public Class Output
 	Inherits System.Web.UI.UserControl
 
 #Region " Web Form Designer Generated Code "
@@ -20,26 +20,32 @@ Public Class ServerTime
 		'Do not modify it using the code editor.
 		InitializeComponent()
 		MyBase.OnInit(e)
-	End Sub
+    End Sub
 
 #End Region
 
-#Region " Add following code when switching from Server event to client Callback "
-	' BEGIN: Add following code when switching from Server event to client Callback
+#Region "Add following code when switching from Server event to client Callback "
+    ' BEGIN: Add following code when switching from Server event to client Callback
     Protected WithEvents Callback1 As BeldeRia.WebControls.Callback
-
     ''' <summary>
-    ''' The parameter is lowercased and must equal "date", "timzone" or "time" exactly; any other
-    ''' value leaves the label unchanged.
+    ''' The parameter is lowercased and matched against "date", "timzone" and "time"; for any other
+    ''' value nothing is written after the default output is cleared.
     ''' </summary>
     Private Sub Callback1_Execute(ByVal sender As Object, ByVal e As BeldeRia.WebControls.CallbackEventArgs) Handles Callback1.Execute
-        Dim lowerStr As String = e.Parameter.ToLower()
-        If lowerStr.CompareTo("date") = 0 Then
-            lServer.Text = "Today is: " + DateTime.Now.ToShortDateString() + " ."
-        ElseIf lowerStr.CompareTo("timzone") = 0 Then
-            lServer.Text = "Server time zone is: " + TimeZone.CurrentTimeZone.StandardName + " ."
-        ElseIf lowerStr.CompareTo("time") = 0 Then
-            lServer.Text = "Current time is: " + DateTime.Now.ToShortTimeString() + " ."
+        ' Clear the default Server Time output
+        e.ClearDefaultOutput()
+
+        ' Output your results here
+        Dim info As String = e.Parameter.ToLower()
+        If info.CompareTo("date") = 0 Then
+            Dim result As String = "Today is: " + DateTime.Now.ToShortDateString() + " ."
+            e.Writer.Write(result)
+        ElseIf info.CompareTo("timzone") = 0 Then
+            Dim result As String = "Server's time zone is: " + TimeZone.CurrentTimeZone.StandardName + " ."
+            e.Writer.Write(result)
+        ElseIf info.CompareTo("time") = 0 Then
+            Dim result As String = "Current time is: " + DateTime.Now.ToShortTimeString() + " ."
+            e.Writer.Write(result)
         End If
     End Sub
     ' END: Add following code when switching from Server event to client Callback 
@@ -51,8 +57,6 @@ Public Class ServerTime
 	Protected demoTab As DemoTabControl
 
 	Private Sub Page_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-		' Initial label text; a matching callback branch replaces it.
-		lServer.Text = "Server time is: " + DateTime.Now.ToShortTimeString() + " ."
 	End Sub
 End Class
 End Namespace
