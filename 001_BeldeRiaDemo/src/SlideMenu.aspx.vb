@@ -19,8 +19,7 @@ Public Class SlideMenuDemo
     ''' </summary>
     Private Sub Page_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' Put user code to initialize the page here
-        Dim header As PageHeader = DirectCast(LoadControl("..\PageHeader.ascx"), PageHeader)
-        Me.panHeader.Controls.Add(header)
+        Me.panHeader.Controls.Add(LoadControl("..\PageHeader.ascx"))
 
 
         ' get client request feature name
@@ -84,8 +83,7 @@ Public Class SlideMenuDemo
             For Each item In Me.mnuNav.MenuItems
                 ' Items without a NavigateUrl keep their state. Every other item is set or
                 ' cleared, so only matches end up selected.
-                If item.NavigateUrl Is Nothing Then
-                Else
+                If Not item.NavigateUrl Is Nothing Then
                     item.Selected = (item.NavigateUrl.IndexOf("?demo=" + requestFeature) > 0)
                 End If
             Next

@@ -19,8 +19,7 @@ Public Class CallbackDemo
     Protected panContent As System.Web.UI.HtmlControls.HtmlGenericControl
 
 	Private Sub Page_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-		Dim header As PageHeader = DirectCast(Me.LoadControl("..\PageHeader.ascx"), PageHeader)
-		Me.panHeader.Controls.Add(header)
+		Me.panHeader.Controls.Add(Me.LoadControl("..\PageHeader.ascx"))
 
 		' Get the possible parameters
 		Dim demoPage As String = Me.Request.QueryString("demo")

@@ -52,8 +52,7 @@ Public Class CurrencyCallback
             Dim computeValue As Double = input * rate.Rate
 
             ' Example: 100 USD at a rate of 0.9 gives "100 USD = 90.00 EUR".
-            Dim resultStr As String = input.ToString + " " + vFrom + " = " + computeValue.ToString("0.00") + " " + vTo
-            Me.lResult.Text = resultStr
+            Me.lResult.Text = input.ToString + " " + vFrom + " = " + computeValue.ToString("0.00") + " " + vTo
         Catch ex As Exception
             lResult.Text = ex.Message
         End Try

@@ -38,14 +38,11 @@ Public Class Output
         ' Output your results here
         Dim info As String = e.Parameter.ToLower()
         If info.CompareTo("date") = 0 Then
-            Dim result As String = "Today is: " + DateTime.Now.ToShortDateString() + " ."
-            e.Writer.Write(result)
+            e.Writer.Write("Today is: " + DateTime.Now.ToShortDateString() + " .")
         ElseIf info.CompareTo("timzone") = 0 Then
-            Dim result As String = "Server's time zone is: " + TimeZone.CurrentTimeZone.StandardName + " ."
-            e.Writer.Write(result)
+            e.Writer.Write("Server's time zone is: " + TimeZone.CurrentTimeZone.StandardName + " .")
         ElseIf info.CompareTo("time") = 0 Then
-            Dim result As String = "Current time is: " + DateTime.Now.ToShortTimeString() + " ."
-            e.Writer.Write(result)
+            e.Writer.Write("Current time is: " + DateTime.Now.ToShortTimeString() + " .")
         End If
     End Sub
     ' END: Add following code when switching from Server event to client Callback 

@@ -103,8 +103,7 @@ Public Class QuickVote
         reader.Close()
 
         vTo = vFrom + 1
-        Dim valueTo As String = vTo.ToString()
-        sql = "Update voting set " + voteResult + "=" + valueTo + " where ProductName='" + DirectCast(m_Products(i), String) + "'"
+        sql = "Update voting set " + voteResult + "=" + vTo.ToString() + " where ProductName='" + DirectCast(m_Products(i), String) + "'"
         ExecuteSQL(conn, sql, False)
 
         ' Update Total
@@ -159,8 +158,7 @@ Public Class QuickVote
         Cmd.CommandText = sql
 
         If bIsQuery Then
-            Dim r As OleDbDataReader = Cmd.ExecuteReader()
-            Return r
+            Return Cmd.ExecuteReader()
         Else
             Cmd.ExecuteNonQuery()
             Return Nothing

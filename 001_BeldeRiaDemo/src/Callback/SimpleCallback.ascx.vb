@@ -42,8 +42,8 @@ Public Class SimpleCallback
         ' the requested page.
         Dim bizObj As New BussinessLayer_Car(carMake, Request.PhysicalPath)
         Me.lCarMake.Text = bizObj.Make
-        Me.lCarModel.Text = bizObj.model
-        Me.lCarStyle.Text = bizObj.style
+        Me.lCarModel.Text = bizObj.Model
+        Me.lCarStyle.Text = bizObj.Style
         Me.lCarDescription.Text = bizObj.Description
         Me.imgCar.ImageUrl = bizObj.ImageUrl
 
