@@ -74,8 +74,7 @@ namespace BeldeRia.Utils
 
 		private static string GetVSNetIDEPath(string regRoot, bool express)
 		{
-			RegistryKey localMachine = Registry.LocalMachine;
-			RegistryKey vs = localMachine.OpenSubKey(@"SOFTWARE\Microsoft\" + regRoot);
+			RegistryKey vs = Registry.LocalMachine.OpenSubKey(@"SOFTWARE\Microsoft\" + regRoot);
 			if (vs == null) return null;
 
 			string installDir = (string)vs.GetValue("InstallDir");
